@@ -62,7 +62,7 @@ namespace com.savour.games
 									Sound sound=new Sound(pathSound);
 									sound.Play();
 								}
-							}else if(casillaA.Equals(casColorActual)){
+							}else if(casillaA.iguales(casColorActual)){
 								casColorActual=null;
 								pilaCasillas.Clear();
 								CambiarImagenColor(casillaA,coloresAsignados[casillaA.devNumColor()-1].Images[0]);
@@ -270,6 +270,7 @@ namespace com.savour.games
 							labelTiempoE.Text=tiempoExtra.ToString();
 							//INICIO TIMERS PARA QUE VUELVAN A FUNCIONAR
 							InicializarTimers();
+							InicializarLabels();
 							//GENERO TABLERO NUEVO CON LA DIFICULTAD ACTUAL
 							GenerarTablero(false,0);
 						}

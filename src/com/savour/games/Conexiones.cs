@@ -12,6 +12,122 @@ namespace com.savour.games
 	/// </summary>
 	public partial class Conexiones : System.Windows.Forms.Form
 	{
+		// Tipos de juego.
+		private const int _JUEGOPRACTICAR = 0 ;
+		private const int _JUEGODESAFIO = 1 ;
+		// Codigos de caracter.
+		private const int ASCII_RETURN = 13 ;
+		private const int ASCII_ONE = 49 ;
+		private const int ASCII_NINE = 57 ;
+		private const int ASCII_ZMINUS = 122 ;
+		// Alto de la caja del nombre del Salon de la Fama.
+		private const int _DESPLAZAMIENTOHOF = 23 ;
+		// Archivos de la carpeta del programa y la web del autor.
+		private const string _PATHIDIOMA = "Ingles.txt" ;
+		private const string _PATHHOWTO = "ComoJugar.htm" ;
+		private const string _PATHABOUT = "http://www.savour.com" ;
+		private const string _PATHHOF = "SalonFama.txt" ;
+		private const string _PATHSAVE1 = "Partida1.sav" ;
+		private const string _PATHSAVE2 = "Partida2.sav" ;
+		private const string _PATHSAVE3 = "Partida3.sav" ;
+		private const string _PATHSAVE4 = "Partida4.sav" ;
+		private const string _PATHSAVE5 = "Partida5.sav" ;
+		private const string _PATHSONIDO4 = "sonido4.wav" ;
+		private const string _PATHSONIDO5 = "sonido5.wav" ;
+		private const string _PATHSONIDO6 = "sonido6.wav" ;
+		private const string _PATHSONIDO7 = "sonido7.wav" ;
+		private const string _PATHSONIDO8 = "sonido8.wav" ;
+
+		private string pathDir ;
+		private difJuego[] juego = new difJuego[5] ;
+		private panelesConexion paneles = new panelesConexion() ;
+		private Random aleatorio = new Random() ;
+		private List<entradaHOF> listaHOF = new List<entradaHOF>() ;
+		private int dificultadActual ;
+		private int tipoJuego ;
+		// 1 espaniol, 0 ingles.
+		private int idiomaEspaniol = 1 ;
+		// casillas[i,j]: i a lo ancho, j hacia abajo.
+		private PictureBox[,] casillas = new PictureBox[11,8] ;
+		private PictureBox casillaActiva ;
+		private ImageList[] coloresAsignados ;
+		private Label[] labelsHOF = new Label[11] ;
+		private Label[] labelsPuntosHOF = new Label[10] ;
+		private Stack<casilla> pilaCasillas = new Stack<casilla>(88) ;
+		private casilla casColorActual ;
+		private casilla casAux ;
+		private casilla[][] arrayJugadas = new casilla[7][] ;
+		private List<int> panelesUsados = new List<int>() ;
+		private int coloresResueltos ;
+		private bool esperandoConfirmacion1, esperandoConfirmacion2, esperandoConfirmacion3 ;
+		// true mientras no hay partida en curso.
+		private bool finJuego = true ;
+		private int puntos, bonus, tiempoExtra ;
+		private bool usandoTiempoExtra ;
+		private int coordenadaI, coordenadaJ ;
+		private int contadorTimer1, tickTimer, topeTimer2, contadorTimer6, contadorTimer7 ;
+		private System.Windows.Forms.Timer timer1, timer3, timer4, timer5, timer6, timer7, timer8 ;
+		private bool salvar, mostrandoHOF, pidiendoPulsarTeclaPuntuacion, pidiendoPulsarTeclaHOF, teclaPulsada ;
+		private bool timer3HOF, timer4HOF, finTeclasHOF ;
+		private string textoLabelConfirmar = "¿Confirmar?" ;
+		private string textoLabelPuntuacion = "Puntos" ;
+		private string textoLabelNivel = "Nivel" ;
+		private string textoLabelPuntuacionCambioNivel = "¡Enhorabuena!" ;
+		private string textoLabelBonusCambioNivel = "Ha pasado" ;
+		private string textoLabelTiempoCambioNivel = "al nivel" ;
+		private string textoMensajeCrearNuevaPartida = "¿Desea empezar una partida nueva?" ;
+		private string textoMensajeCargarPartida = "Se perdera la partida en curso. ¿Desea cargar la partida?" ;
+		private string textoMensajeSalvarPartida = "Partida guardada" ;
+		private string textoMensajeSobreEscribirPartida = "¿Desea sobreescribir la partida guardada?" ;
+
+		public Conexiones(){
+			InitializeComponent();
+			try{
+				pathDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) ;
+				juego[0] = new difJuego(30,120,100,"Principiante","Beginner",2,2,7,5) ;
+				juego[1] = new difJuego(40,150,250,"Pensador","Thinker",2,1,8,5) ;
+				juego[2] = new difJuego(50,180,450,"Cerebro","Brain",1,1,8,6) ;
+				juego[3] = new difJuego(60,210,700,"Maestro","Master",1,0,9,6) ;
+				juego[4] = new difJuego(70,240,1000,"Genio","Genius",0,0,10,7) ;
+				coloresAsignados = new ImageList[]{imageListVerde,imageListRojo,imageListAmarillo,imageListAzul,imageListBlanco,imageListNaranja,imageListLila} ;
+				// pictureBoxN es casillas[(N-1)/8,(N-1)%8].
+				for (int n = 1; n <= 88; n++){
+					PictureBox pb = (PictureBox)panel1.Controls["pictureBox"+n] ;
+					casillas[(n-1)/8,(n-1)%8] = pb ;
+					pb.MouseDown += new MouseEventHandler(ManejadorConseguirFoco) ;
+					pb.DoubleClick += new EventHandler(ManejadorDobleClick) ;
+					pb.GotFocus += new EventHandler(GotFocusHandler) ;
+				}
+				for (int n = 0; n < 11; n++){
+					labelsHOF[n] = (Label)panelPuntuacion.Controls["labelHOF"+(n+1)] ;
+				}
+				for (int n = 0; n < 10; n++){
+					labelsPuntosHOF[n] = (Label)panelPuntuacion.Controls["labelpHOF"+(n+1)] ;
+				}
+				panelPuntuacion.Click += new EventHandler(ManejadorClickPanel) ;
+				panelEscogerIdioma.BringToFront() ;
+				// Sin archivo, el Salon de la Fama son diez entradas vacias.
+				string rutaHOF = System.IO.Path.Combine(pathDir,_PATHHOF) ;
+				StreamReader sr = null ;
+				if (System.IO.File.Exists(rutaHOF) == true){
+					sr = new StreamReader(rutaHOF) ;
+				}
+				for (int n = 0; n < 10; n++){
+					if (sr == null){
+						listaHOF.Add(new entradaHOF(0,"")) ;
+					}else{
+						int puntosHOF = int.Parse(sr.ReadLine()) ;
+						listaHOF.Add(new entradaHOF(puntosHOF,sr.ReadLine())) ;
+					}
+				}
+				if (sr != null){
+					sr.Close() ;
+				}
+			}catch(Exception ex){
+				MessageBox.Show(ex.ToString(),"Error en Conexiones()");
+			}
+		}
+
 		/// <summary>
 		/// Each line of the language file sets one text, in the fixed order below, using the text
 		/// before the first '-'. A line without '-' makes Substring(0,-1) throw. A file with too
@@ -135,7 +251,8 @@ namespace com.savour.games
 
 
 		/// <summary>
-		/// timer1 is paused while the panel is open and resumed when it is closed.
+		/// timer1 is paused while the panel is open and resumed when it is closed, unless the game
+		/// has ended or was saved meanwhile.
 		/// </summary>
 		private void MenuAcercaDe(object sender, System.EventArgs e) {
 			PasarPanelAcercaDeAdelante() ;
@@ -211,14 +328,14 @@ namespace com.savour.games
 		
 		private void CerrarAcercaDe(object sender, System.EventArgs e) {
 			PasarPanelAcercaDeAtras() ;
-			if (timer1 != null){
+			if (timer1 != null && finJuego == false){
 				timer1.Enabled = true ;
 			}
 		}
 		
 		private void CerrarGuardar(object sender, System.EventArgs e) {
 			PasarPanelGuardarAtras() ;
-			if (timer1 != null){
+			if (timer1 != null && finJuego == false){
 				timer1.Enabled = true ;
 			}
 		}
@@ -928,6 +1045,454 @@ namespace com.savour.games
 			}catch(Exception ex){
 				MessageBox.Show(ex.ToString(),"Error en BorrarJugadaActual()");
 			}
+		}
+
+		/// <summary>
+		/// Empieza una partida nueva: puntos, tiempo extra y tableros usados a cero.
+		/// </summary>
+		private void InicializarVariables(){
+			puntos = 0 ;
+			tiempoExtra = 0 ;
+			usandoTiempoExtra = false ;
+			panelesUsados.Clear() ;
+			teclaPulsada = false ;
+			pidiendoPulsarTeclaPuntuacion = false ;
+			finJuego = false ;
+		}
+
+		/// <summary>
+		/// Pone en marcha el reloj de un tablero. En practica cuenta hacia arriba desde 0 y en
+		/// desafio hacia abajo desde el tiempo del nivel. timer3 empieza parado; EventoTimer lo
+		/// enciende en topeTimer2, y su intervalo gasta el bonus a la vez que el reloj llega a 0.
+		/// </summary>
+		private void InicializarTimers(){
+			if (timer1 != null){
+				timer1.Dispose() ;
+			}
+			timer1 = new System.Windows.Forms.Timer() ;
+			timer1.Tick += new System.EventHandler(EventoTimer) ;
+			timer1.Interval = 100 ;
+			if (timer3 != null){
+				timer3.Dispose() ;
+			}
+			timer3 = new System.Windows.Forms.Timer() ;
+			timer3.Tick += new System.EventHandler(EventoTimer3) ;
+			tickTimer = 0 ;
+			bonus = juego[dificultadActual].getBonus() ;
+			if (tipoJuego == _JUEGOPRACTICAR){
+				contadorTimer1 = 0 ;
+			}else{
+				contadorTimer1 = juego[dificultadActual].getTiempo() ;
+			}
+			topeTimer2 = juego[dificultadActual].getTiempo() / 2 ;
+			timer3.Interval = topeTimer2 * 1000 / bonus ;
+			timer1.Enabled = true ;
+		}
+
+		private void InicializarLabels(){
+			labelPuntos.Text = puntos.ToString() ;
+			labelBonus.Text = bonus.ToString() ;
+			labelTiempoE.Text = tiempoExtra.ToString() ;
+			labelDificultad.Text = juego[dificultadActual].getDificultad(idiomaEspaniol) ;
+			pictureBoxReloj.Image = imageList1.Images[2] ;
+			labelConfirmar.Text = "" ;
+		}
+
+		/// <summary>
+		/// Dibuja un tablero del nivel actual en su rango de casillas. Uno nuevo (cargada false) se
+		/// escoge al azar entre los no usados y empieza sin jugadas; uno cargado es el numero
+		/// numeroPanel y conserva las jugadas leidas del archivo.
+		/// </summary>
+		private void GenerarTablero(bool cargada, int numeroPanel){
+			try{
+				difJuego dif = juego[dificultadActual] ;
+				if (cargada == false){
+					if (panelesUsados.Count >= paneles.numeroPaneles(dificultadActual)){
+						panelesUsados.Clear() ;
+					}
+					do{
+						numeroPanel = aleatorio.Next(paneles.numeroPaneles(dificultadActual)) ;
+					}while (panelesUsados.Contains(numeroPanel)) ;
+					panelesUsados.Add(numeroPanel) ;
+					arrayJugadas = new casilla[7][] ;
+					pilaCasillas.Clear() ;
+					casColorActual = null ;
+					esperandoConfirmacion1 = false ;
+					esperandoConfirmacion2 = false ;
+					esperandoConfirmacion3 = false ;
+					coordenadaI = dif.getInicioI() ;
+					coordenadaJ = dif.getInicioJ() ;
+				}
+				coloresResueltos = 0 ;
+				for (int c = 0; c < 7; c++){
+					if (arrayJugadas[c] != null){
+						coloresResueltos++ ;
+					}
+				}
+				for (int i = 0; i < 11; i++){
+					for (int j = 0; j < 8; j++){
+						bool dentro = i >= dif.getInicioI() && i <= dif.getFinI() && j >= dif.getInicioJ() && j <= dif.getFinJ() ;
+						casillas[i,j].Tag = new casilla(i,j,0) ;
+						casillas[i,j].Image = imageList1.Images[dentro ? 4 : 3] ;
+						casillas[i,j].Enabled = dentro ;
+					}
+				}
+				foreach (casilla cas in paneles.devolverPanel(dificultadActual,numeroPanel)){
+					int i = dif.getInicioI() + cas.devi() ;
+					int j = dif.getInicioJ() + cas.devj() ;
+					casillas[i,j].Tag = new casilla(i,j,cas.devNumColor()) ;
+					casillas[i,j].Image = coloresAsignados[cas.devNumColor()-1].Images[0] ;
+				}
+				casillaActiva = casillas[coordenadaI,coordenadaJ] ;
+				PintarCasillaActiva(coordenadaI,coordenadaJ) ;
+				fondoInicial.Visible = false ;
+				menuItem10.Enabled = true ;
+				fondoPanelJuego.SendToBack() ;
+				labelGAMEOVER.SendToBack() ;
+				panel1.Focus() ;
+			}catch(Exception ex){
+				MessageBox.Show(ex.ToString(),"Error en GenerarTablero()");
+			}
+		}
+
+		/// <summary>
+		/// Lleva el marco del cursor (las cuatro barras) alrededor de casillas[i,j].
+		/// </summary>
+		private void PintarCasillaActiva(int i, int j){
+			Point p = casillas[i,j].Location ;
+			casillaActivaN.Location = p ;
+			casillaActivaO.Location = p ;
+			casillaActivaS.Location = new Point(p.X,p.Y+18) ;
+			casillaActivaE.Location = new Point(p.X+18,p.Y) ;
+		}
+
+		private bool EncontrarIndicesPcBox(PictureBox pb, out int i, out int j){
+			for (i = 0; i < 11; i++){
+				for (j = 0; j < 8; j++){
+					if (casillas[i,j] == pb){
+						return true ;
+					}
+				}
+			}
+			j = 0 ;
+			return false ;
+		}
+
+		/// <summary>
+		/// Pone img en los dos extremos del color de cas.
+		/// </summary>
+		private void CambiarImagenColor(casilla cas, Image img){
+			foreach (PictureBox pb in casillas){
+				if (pb.Tag != null && ((casilla)pb.Tag).devNumColor() == cas.devNumColor()){
+					pb.Image = img ;
+				}
+			}
+		}
+
+		/// <summary>
+		/// Mueve el cursor a la casilla (i,j). Sin camino abierto solo mueve. Con camino abierto:
+		/// una casilla vacia lo alarga, la anterior a la cabeza lo acorta, el otro extremo del color
+		/// lo une, y una casilla de otro camino unido pide confirmacion (esperandoConfirmacion2) y,
+		/// al repetir el movimiento, borra ese camino y sigue por ella. Lo demas no se mueve.
+		/// </summary>
+		private void EjecutarJugada(int i, int j){
+			try{
+				bool mover = casColorActual == null ;
+				bool preguntando = false ;
+				bool unida = false ;
+				esperandoConfirmacion1 = false ;
+				esperandoConfirmacion3 = false ;
+				casilla destino = (casilla)casillas[i,j].Tag ;
+				if (casColorActual != null){
+					int color = casColorActual.devNumColor() ;
+					// pila[0] es la cabeza del camino y pila[1] la casilla anterior.
+					casilla[] pila = pilaCasillas.ToArray() ;
+					if (esperandoConfirmacion2 && casAux.devi() == i && casAux.devj() == j){
+						BorrarJugada(destino.devNumColor()-10) ;
+						coloresResueltos-- ;
+					}
+					if (destino.devNumColor() == 0){
+						destino.modificarNumColor(10+color) ;
+						pilaCasillas.Push(destino) ;
+						casillas[i,j].Image = imageList1.Images[0] ;
+						mover = true ;
+					}else if (pila.Length > 1 && pila[1].devi() == i && pila[1].devj() == j){
+						casilla cabeza = pilaCasillas.Pop() ;
+						((casilla)casillas[cabeza.devi(),cabeza.devj()].Tag).modificarNumColor(0) ;
+						casillas[cabeza.devi(),cabeza.devj()].Image = imageList1.Images[4] ;
+						mover = true ;
+					}else if (destino.devNumColor() == color && (casColorActual.devi() != i || casColorActual.devj() != j)){
+						pilaCasillas.Push(destino) ;
+						casilla[] jugada = pilaCasillas.ToArray() ;
+						Array.Reverse(jugada) ;
+						arrayJugadas[color-1] = jugada ;
+						for (int k = 1; k < jugada.Length-1; k++){
+							casillas[jugada[k].devi(),jugada[k].devj()].Image = coloresAsignados[color-1].Images[2] ;
+						}
+						CambiarImagenColor(destino,coloresAsignados[color-1].Images[1]) ;
+						pilaCasillas.Clear() ;
+						casColorActual = null ;
+						coloresResueltos++ ;
+						mover = true ;
+						unida = true ;
+					}else if (destino.devNumColor() > 10 && destino.devNumColor() != 10+color){
+						esperandoConfirmacion2 = true ;
+						casAux = destino ;
+						preguntando = true ;
+						string pathSound = System.IO.Path.Combine(pathDir,_PATHSONIDO4) ;
+						Sound sound = new Sound(pathSound) ;
+						sound.Play() ;
+					}
+				}
+				if (preguntando == false){
+					esperandoConfirmacion2 = false ;
+				}
+				if (mover){
+					casillaActiva = casillas[i,j] ;
+					PintarCasillaActiva(i,j) ;
+				}
+				// Con todos los colores del tablero unidos se gana el tablero.
+				if (unida && coloresResueltos == paneles.devolverPanel(dificultadActual,panelesUsados[panelesUsados.Count-1]).Count / 2){
+					if (tipoJuego == _JUEGOPRACTICAR){
+						InicializarTimers() ;
+						GenerarTablero(false,0) ;
+					}else{
+						timer1.Enabled = false ;
+						timer3.Enabled = false ;
+						if (usandoTiempoExtra){
+							tiempoExtra = contadorTimer1 ;
+						}else{
+							tiempoExtra += contadorTimer1 ;
+						}
+						menuItem10.Enabled = false ;
+						teclaPulsada = false ;
+						labelMarcadorPuntuacion.Text = textoLabelPuntuacion+": "+puntos ;
+						labelMarcadorBonus.Text = " "+"Bonus"+": "+bonus ;
+						labelMarcadorTiempo.Text = labelTextoTiempoE.Text+tiempoExtra ;
+						labelMarcadorNivel.Text = textoLabelNivel+": "+juego[dificultadActual].getDificultad(idiomaEspaniol) ;
+						PasarPanelPuntuacionAdelante() ;
+						string pathSound = System.IO.Path.Combine(pathDir,_PATHSONIDO7) ;
+						Sound sound = new Sound(pathSound) ;
+						sound.Play() ;
+						timer4 = new System.Windows.Forms.Timer() ;
+						timer4.Tick += new System.EventHandler(EventoTimer4) ;
+						timer4.Interval = 50 ;
+						timer4.Enabled = true ;
+					}
+				}
+			}catch(Exception ex){
+				MessageBox.Show(ex.ToString(),"Error en EjecutarJugada()");
+			}
+		}
+
+		/// <summary>
+		/// Borra el camino unido del color numColor: vacia sus casillas interiores y deja sus
+		/// extremos en reposo.
+		/// </summary>
+		private void BorrarJugada(int numColor){
+			casilla[] jugada = arrayJugadas[numColor-1] ;
+			for (int k = 1; k < jugada.Length-1; k++){
+				((casilla)casillas[jugada[k].devi(),jugada[k].devj()].Tag).modificarNumColor(0) ;
+				casillas[jugada[k].devi(),jugada[k].devj()].Image = imageList1.Images[4] ;
+			}
+			CambiarImagenColor(jugada[0],coloresAsignados[numColor-1].Images[0]) ;
+			arrayJugadas[numColor-1] = null ;
+		}
+
+		/// <summary>
+		/// Busca cas en los caminos unidos: p es el camino y q su posicion en el.
+		/// </summary>
+		private bool EstaEnJugadas(casilla cas, ref int p, ref int q){
+			for (p = 0; p < 7; p++){
+				if (arrayJugadas[p] != null){
+					for (q = 0; q < arrayJugadas[p].Length; q++){
+						if (arrayJugadas[p][q].devi() == cas.devi() && arrayJugadas[p][q].devj() == cas.devj()){
+							return true ;
+						}
+					}
+				}
+			}
+			return false ;
+		}
+
+		/// <summary>
+		/// Vuelve a abrir el camino p hasta su casilla q como el camino que se esta dibujando; las
+		/// casillas que venian despues se vacian.
+		/// </summary>
+		private void VolverAJugada(int p, int q){
+			casilla[] jugada = arrayJugadas[p] ;
+			arrayJugadas[p] = null ;
+			pilaCasillas.Clear() ;
+			for (int k = 0; k < jugada.Length; k++){
+				casilla cas = (casilla)casillas[jugada[k].devi(),jugada[k].devj()].Tag ;
+				if (k <= q){
+					pilaCasillas.Push(cas) ;
+					if (k > 0){
+						casillas[cas.devi(),cas.devj()].Image = imageList1.Images[0] ;
+					}
+				}else if (k < jugada.Length-1){
+					cas.modificarNumColor(0) ;
+					casillas[cas.devi(),cas.devj()].Image = imageList1.Images[4] ;
+				}
+			}
+			casColorActual = pilaCasillas.ToArray()[pilaCasillas.Count-1] ;
+		}
+
+		private void PasarPanelPuntuacionAdelante(){
+			panelPuntuacion.Visible = true ;
+			panelPuntuacion.BringToFront() ;
+			fondoPanelPuntuacion.BringToFront() ;
+			labelMarcadorPuntuacion.BringToFront() ;
+			labelMarcadorBonus.BringToFront() ;
+			labelMarcadorTiempo.BringToFront() ;
+			labelMarcadorNivel.BringToFront() ;
+			pictureBotonMarcador.Image = imageListBoton.Images[0] ;
+			pictureBotonMarcador.Enabled = true ;
+			pictureBotonMarcador.BringToFront() ;
+		}
+
+		/// <summary>
+		/// Deja el panel del tablero como al empezar un tablero: el fondo y el GAME OVER detras y el
+		/// panel de puntuacion oculto.
+		/// </summary>
+		private void RellenarFondo(){
+			fondoPanelJuego.SendToBack() ;
+			labelGAMEOVER.SendToBack() ;
+			panelPuntuacion.SendToBack() ;
+			panelPuntuacion.Visible = false ;
+		}
+
+		private void PonerCasillasBlanco(){
+			foreach (PictureBox pb in casillas){
+				pb.Image = imageList1.Images[4] ;
+			}
+		}
+
+		/// <summary>
+		/// Fin de una partida de desafio: con puntos para el Salon de la Fama pide el nombre; si no,
+		/// vuelve la imagen de inicio.
+		/// </summary>
+		private void TerminarPartida(){
+			if (puntos > listaHOF[9].devPuntuacion()){
+				panelPuntuacion.Visible = true ;
+				panelPuntuacion.BringToFront() ;
+				fondoPanelPuntuacion.BringToFront() ;
+				labelEscribirHof.BringToFront() ;
+				txtEscribirHof.BringToFront() ;
+				txtEscribirHof.Text = "" ;
+				finTeclasHOF = false ;
+				mostrandoHOF = true ;
+				if (timer5 != null){
+					timer5.Dispose() ;
+				}
+				timer5 = new System.Windows.Forms.Timer() ;
+				timer5.Tick += new System.EventHandler(EventoTimer5) ;
+				timer5.Interval = 100 ;
+				timer5.Enabled = true ;
+				txtEscribirHof.Focus() ;
+			}else{
+				fondoInicial.Visible = true ;
+				menuItem10.Enabled = false ;
+			}
+		}
+
+		/// <summary>
+		/// Pone (puntos, nombre) en su puesto del Salon de la Fama, baja los de detras, deja diez y
+		/// lo guarda. Con empate, el que ya estaba queda delante.
+		/// </summary>
+		private void EscribirEnElHof(string nombre){
+			try{
+				int puesto = 10 ;
+				while (puesto > 0 && puntos > listaHOF[puesto-1].devPuntuacion()){
+					puesto-- ;
+				}
+				if (puesto < 10){
+					listaHOF.Insert(puesto,new entradaHOF(puntos,nombre)) ;
+					listaHOF.RemoveAt(10) ;
+					StreamWriter sw = new StreamWriter(System.IO.Path.Combine(pathDir,_PATHHOF),false) ;
+					foreach (entradaHOF entrada in listaHOF){
+						sw.WriteLine(entrada.devPuntuacion().ToString()) ;
+						sw.WriteLine(entrada.devNombre()) ;
+					}
+					sw.Close() ;
+				}
+			}catch(Exception ex){
+				MessageBox.Show(ex.ToString(),"Error en EscribirEnElHof()");
+			}
+		}
+
+		/// <summary>
+		/// Para lo que este en marcha y enseña el Salon de la Fama. timer3HOF y timer4HOF recuerdan
+		/// si el bonus o el marcador estaban corriendo, para que EventoTimer8 los siga al cerrar.
+		/// </summary>
+		private void MenuHOF(object sender, System.EventArgs e) {
+			if (timer1 != null){
+				timer1.Enabled = false ;
+			}
+			if (timer3 != null && timer3.Enabled){
+				timer3.Enabled = false ;
+				timer3HOF = true ;
+			}
+			if (timer4 != null && timer4.Enabled){
+				timer4.Enabled = false ;
+				timer4HOF = true ;
+			}
+			mostrandoHOF = true ;
+			InicioHoF() ;
+		}
+
+		private void InicioHoF(){
+			panelPuntuacion.Visible = true ;
+			panelPuntuacion.BringToFront() ;
+			fondoPanelPuntuacion.BringToFront() ;
+			labelHOF.BringToFront() ;
+			contadorTimer7 = 0 ;
+			if (timer7 != null){
+				timer7.Dispose() ;
+			}
+			timer7 = new System.Windows.Forms.Timer() ;
+			timer7.Tick += new System.EventHandler(EventoTimer7) ;
+			timer7.Interval = 20 ;
+			timer7.Enabled = true ;
+		}
+
+		/// <summary>
+		/// Escribe las diez entradas en sus labels, en el sitio desde el que EventoTimer8 las
+		/// desliza, y arranca esa animacion.
+		/// </summary>
+		private void MostrarHoF(){
+			labelsHOF[0].BringToFront() ;
+			for (int n = 0; n < 10; n++){
+				labelsHOF[n+1].Text = listaHOF[n].devNombre() ;
+				labelsHOF[n+1].Location = new Point(40,labelsHOF[n+1].Location.Y) ;
+				labelsHOF[n+1].BringToFront() ;
+				labelsPuntosHOF[n].Text = listaHOF[n].devPuntuacion().ToString() ;
+				labelsPuntosHOF[n].Location = new Point(157,labelsPuntosHOF[n].Location.Y) ;
+				labelsPuntosHOF[n].BringToFront() ;
+			}
+			contadorTimer7 = 0 ;
+			timer7.Dispose() ;
+			timer7 = new System.Windows.Forms.Timer() ;
+			timer7.Tick += new System.EventHandler(EventoTimer8) ;
+			timer7.Interval = 20 ;
+			timer7.Enabled = true ;
+		}
+
+		/// <summary>
+		/// Cada hueco enseña si su archivo existe (Tag true) o no, en el idioma escogido.
+		/// </summary>
+		private void VerPartidasGuardadas(){
+			PictureBox[] huecos = {pictureGuardar1,pictureGuardar2,pictureGuardar3,pictureGuardar4,pictureGuardar5} ;
+			string[] rutas = {_PATHSAVE1,_PATHSAVE2,_PATHSAVE3,_PATHSAVE4,_PATHSAVE5} ;
+			for (int n = 0; n < 5; n++){
+				bool guardada = System.IO.File.Exists(System.IO.Path.Combine(pathDir,rutas[n])) ;
+				huecos[n].Image = imageListGuardar.Images[4*n + (guardada ? 0 : 2) + idiomaEspaniol] ;
+				huecos[n].Tag = guardada ;
+			}
+		}
+
+		private void MenuCerrarAplicacion(object sender, System.EventArgs e) {
+			this.Close() ;
 		}
 		
 	}
