@@ -83,7 +83,7 @@ namespace com.savour.games
 		public Conexiones(){
 			InitializeComponent();
 			try{
-				pathDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) ;
+				pathDir = AppDomain.CurrentDomain.BaseDirectory ;
 				juego[0] = new difJuego(30,120,100,"Principiante","Beginner",2,2,7,5) ;
 				juego[1] = new difJuego(40,150,250,"Pensador","Thinker",2,1,8,5) ;
 				juego[2] = new difJuego(50,180,450,"Cerebro","Brain",1,1,8,6) ;
