@@ -37,14 +37,29 @@ sealed class Juego : IDisposable
 	public void Menu(string item) => Campo<MenuItem>(item).PerformClick();
 	public void Clic(string control) => Lanzar(Campo<Control>(control), "OnClick", EventArgs.Empty);
 	public void Teclas(params Keys[] teclas) { foreach (Keys k in teclas) Lanzar(Form, "OnKeyDown", new KeyEventArgs(k)); }
+	public static System.Drawing.Color Pixel(System.Drawing.Image imagen) => ((System.Drawing.Bitmap)imagen).GetPixel(10, 10);
 	public PictureBox Casilla(int i, int j) => Campo<PictureBox[,]>("casillas")[i, j];
 	public int Color(int i, int j) => ((casilla)Casilla(i, j).Tag).devNumColor();
 	public string Cursor { get { var c = (casilla)Campo<PictureBox>("casillaActiva").Tag; return c.devi() + "," + c.devj(); } }
 	public void Pulsar(int i, int j) => Lanzar(Casilla(i, j), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
 	public void DobleClic(int i, int j) => Lanzar(Casilla(i, j), "OnDoubleClick", EventArgs.Empty);
 
-	/// <summary>The next board drawn at random is board n of its level.</summary>
+	/// <summary>The boards drawn at random are n, n+1, ... of their level.</summary>
 	public void Tablero(int n) => Poner("aleatorio", new Fijo(n));
+
+	/// <summary>Presses Enter on (i,j) and then the arrow keys of camino.</summary>
+	public void Unir(int i, int j, params Keys[] camino) { Pulsar(i, j); Teclas(Keys.Return); Teclas(camino); }
+
+	/// <summary>
+	/// Joins board 0 of level 0, which sits at (2,2): green (2,2)-(5,4), red (4,3)-(6,5) and
+	/// yellow (4,4)-(7,5).
+	/// </summary>
+	public void ResolverTablero0()
+	{
+		Unir(2, 2, Keys.Down, Keys.Down, Keys.Down, Keys.Right, Keys.Right, Keys.Right, Keys.Up);
+		Unir(4, 3, Keys.Right, Keys.Right, Keys.Down, Keys.Down);
+		Unir(4, 4, Keys.Left, Keys.Up, Keys.Up, Keys.Right, Keys.Right, Keys.Right, Keys.Right, Keys.Down, Keys.Down, Keys.Down);
+	}
 
 	/// <summary>Spanish chosen, then the menu item clicked with board n to come.</summary>
 	public static Juego Empezar(string item, int n = 0)
@@ -91,7 +106,7 @@ sealed class Juego : IDisposable
 
 sealed class Fijo : Random
 {
-	readonly int n;
+	int n;
 	public Fijo(int n) { this.n = n; }
-	public override int Next(int maximo) => n;
+	public override int Next(int maximo) => n++ % maximo;
 }
