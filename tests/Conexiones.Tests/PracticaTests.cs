@@ -184,4 +184,21 @@ public class PracticaTests
 			Assert.Equal(1, juego.Color(2, 2));
 		}
 	}
+
+	[Fact]
+	public void UnaPartidaNuevaDuranteElMarcadorLoCierraYSeJuegaConTeclas()
+	{
+		using (var juego = Juego.Empezar("menuItem2"))
+		{
+			juego.ResolverTablero0();
+			juego.Eventos("EventoTimer4", 31);
+			juego.Tablero(0);
+			Juego.Responder(DialogResult.Yes, () => juego.Menu("menuItem4"));
+			Assert.False(juego.Campo<Timer>("timer4").Enabled);
+			Assert.False(juego.Campo<Panel>("panelPuntuacion").Visible);
+			Assert.Equal(0, juego.Campo<int>("puntos"));
+			juego.Teclas(D);
+			Assert.Equal("2,3", juego.Cursor);
+		}
+	}
 }

@@ -1048,15 +1048,26 @@ namespace com.savour.games
 		}
 
 		/// <summary>
-		/// Empieza una partida nueva: puntos, tiempo extra y tableros usados a cero.
+		/// Empieza una partida nueva: puntos, tiempo extra y tableros usados a cero, y cierra el
+		/// marcador, la entrada del nombre o el Salon de la Fama que hubiera abiertos.
 		/// </summary>
 		private void InicializarVariables(){
 			puntos = 0 ;
 			tiempoExtra = 0 ;
 			usandoTiempoExtra = false ;
 			panelesUsados.Clear() ;
+			foreach (System.Windows.Forms.Timer timer in new System.Windows.Forms.Timer[]{timer4,timer5,timer7}){
+				if (timer != null){
+					timer.Enabled = false ;
+				}
+			}
+			RellenarFondo() ;
 			teclaPulsada = false ;
 			pidiendoPulsarTeclaPuntuacion = false ;
+			pidiendoPulsarTeclaHOF = false ;
+			mostrandoHOF = false ;
+			timer3HOF = false ;
+			timer4HOF = false ;
 			finJuego = false ;
 		}
 
