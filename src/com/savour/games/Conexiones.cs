@@ -1346,7 +1346,7 @@ namespace com.savour.games
 					casillas[cas.devi(),cas.devj()].Image = imageList1.Images[4] ;
 				}
 			}
-			casColorActual = pilaCasillas.ToArray()[pilaCasillas.Count-1] ;
+			casColorActual = (casilla)casillas[jugada[0].devi(),jugada[0].devj()].Tag ;
 		}
 
 		private void PasarPanelPuntuacionAdelante(){
