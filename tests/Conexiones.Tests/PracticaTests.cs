@@ -36,6 +36,22 @@ public class PracticaTests
 	}
 
 	[Fact]
+	public void CadaTableroDelCatalogoTieneCadaColorDosVecesEnCasillasDistintasDeSuNivel()
+	{
+		var catalogo = new panelesConexion();
+		int[] anchos = { 6, 7, 8, 9, 11 }, altos = { 4, 5, 6, 7, 8 };
+		for (int nivel = 0; nivel < 5; nivel++)
+			for (int n = 0; n < catalogo.numeroPaneles(nivel); n++)
+			{
+				var tablero = catalogo.devolverPanel(nivel, n);
+				string donde = "nivel " + nivel + ", tablero " + n;
+				Assert.All(tablero.GroupBy(c => c.devNumColor()), g => Assert.True(g.Count() == 2, donde + ": color " + g.Key));
+				Assert.True(tablero.Select(c => c.devi() * 8 + c.devj()).Distinct().Count() == tablero.Count, donde);
+				Assert.All(tablero, c => Assert.True(c.devi() >= 0 && c.devi() < anchos[nivel] && c.devj() >= 0 && c.devj() < altos[nivel], donde));
+			}
+	}
+
+	[Fact]
 	public void LasFlechasMuevenYDanLaVueltaYUnClicMueveElCursor()
 	{
 		using (var juego = Juego.Empezar("menuItem4"))

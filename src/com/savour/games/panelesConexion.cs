@@ -2020,13 +2020,13 @@ namespace com.savour.games
 
                 panelPrincipiante.Clear();
 
-                // Index 19, devolverPanel(3, 19): 10 entries.
+                // Index 19, devolverPanel(3, 19): 10 entries, values 1 to 5 each twice.
                 panelPrincipiante.Add(new casilla(4, 0, 1));
                 panelPrincipiante.Add(new casilla(1, 1, 2));
                 panelPrincipiante.Add(new casilla(1, 2, 3));
                 panelPrincipiante.Add(new casilla(4, 3, 4));
                 panelPrincipiante.Add(new casilla(5, 3, 5));
-                panelPrincipiante.Add(new casilla(7, 3, 4));
+                panelPrincipiante.Add(new casilla(7, 3, 3));
                 panelPrincipiante.Add(new casilla(1, 4, 5));
                 panelPrincipiante.Add(new casilla(6, 5, 4));
                 panelPrincipiante.Add(new casilla(7, 5, 2));
