@@ -8,13 +8,14 @@ using Xunit;
 public class PracticaTests
 {
 	static readonly Keys D = Keys.Down, U = Keys.Up, L = Keys.Left, R = Keys.Right, Intro = Keys.Return;
+	/// <summary>Board sizes of levels 0 to 4.</summary>
+	static readonly int[] anchos = { 6, 7, 8, 9, 11 }, altos = { 4, 5, 6, 7, 8 };
 
 	[Fact]
 	public void CadaEntradaDePracticaDibujaUnTableroDeSuNivelConElRelojDesdeCero()
 	{
 		string[] items = { "menuItem4", "menuItem6", "menuItem7", "menuItem8", "menuItem5" };
 		string[] nombres = { "Principiante", "Pensador", "Cerebro", "Maestro", "Genio" };
-		int[] anchos = { 6, 7, 8, 9, 11 }, altos = { 4, 5, 6, 7, 8 };
 		for (int nivel = 0; nivel < 5; nivel++)
 			using (var juego = Juego.Empezar(items[nivel], 3))
 			{
@@ -39,7 +40,6 @@ public class PracticaTests
 	public void CadaTableroDelCatalogoTieneCadaColorDosVecesEnCasillasDistintasDeSuNivel()
 	{
 		var catalogo = new panelesConexion();
-		int[] anchos = { 6, 7, 8, 9, 11 }, altos = { 4, 5, 6, 7, 8 };
 		for (int nivel = 0; nivel < 5; nivel++)
 			for (int n = 0; n < catalogo.numeroPaneles(nivel); n++)
 			{
