@@ -73,6 +73,9 @@ public class PartidasTests
 			juego.Menu("menuItem11");
 			juego.Clic("pictureGuardar1");
 			Assert.True(juego.Campo<Panel>("panelGuardar").Visible);
+			// No keeps the running game and the slot full.
+			Juego.Responder(DialogResult.No, () => juego.Clic("pictureGuardar4"));
+			Assert.True((bool)juego.Campo<PictureBox>("pictureGuardar4").Tag);
 			var mensajes = Juego.Responder(DialogResult.Yes, () => juego.Clic("pictureGuardar4"));
 			Assert.Equal(new[] { "Cargar: Se perdera la partida en curso. ¿Desea cargar la partida?" }, mensajes);
 
@@ -103,6 +106,26 @@ public class PartidasTests
 			Assert.True(juego.Campo<Panel>("panelGuardar").Visible);
 			juego.Clic("botonCerrarGuardar");
 			Assert.NotSame(juego.Campo<Panel>("panelGuardar"), juego.Form.Controls[0]);
+		}
+	}
+
+	[Fact]
+	public void UnArchivoQueNoSeLeeNoEmpiezaPartidaNiVaciaElHueco()
+	{
+		using (var juego = Juego.Empezar("menuItem2"))
+		{
+			Guardar(juego, "pictureGuardar3");
+			string ruta = Path.Combine(Juego.Carpeta, "Partida3.sav");
+			File.WriteAllLines(ruta, File.ReadAllLines(ruta).Take(12).Concat(new[] { "Fals" }));
+			var mensajes = Cargar(juego, "pictureGuardar3");
+			Assert.StartsWith("error en CargarDatosPartida(): System.FormatException", Assert.Single(mensajes));
+			Assert.True(juego.Campo<bool>("finJuego"));
+			Assert.False(juego.Campo<Timer>("timer1").Enabled);
+			Assert.True(juego.Campo<PictureBox>("fondoInicial").Visible);
+			Assert.False(juego.Campo<MenuItem>("menuItem10").Enabled);
+			Assert.True((bool)juego.Campo<PictureBox>("pictureGuardar3").Tag);
+			// The file is closed again: it opens with no sharing.
+			using (new FileStream(ruta, FileMode.Open, FileAccess.ReadWrite, FileShare.None)) { }
 		}
 	}
 

@@ -303,7 +303,13 @@ namespace com.savour.games
 						// 181.
 						timer1.Enabled = false ;
 				
-						CargarDatosPartida(rutaPartida);
+						if (CargarDatosPartida(rutaPartida) == false){
+							// A file that does not load leaves no game running.
+							finJuego = true ;
+							fondoInicial.Visible = true ;
+							menuItem10.Enabled = false ;
+							return ;
+						}
 						CargarPartida();
 				
 						labelDificultad.Text = juego[dificultadActual].getDificultad(idiomaEspaniol) ;
@@ -411,8 +417,10 @@ namespace com.savour.games
 			}else{
 				if ((bool)pictureGuardar1.Tag == true){
 					CargarNumeroPartida(_PATHSAVE1) ;
-					pictureGuardar1.Image = imageListGuardar.Images[2+idiomaEspaniol] ;
-					pictureGuardar1.Tag = false ;
+					if (System.IO.File.Exists(System.IO.Path.Combine(pathDir,_PATHSAVE1)) == false){
+						pictureGuardar1.Image = imageListGuardar.Images[2+idiomaEspaniol] ;
+						pictureGuardar1.Tag = false ;
+					}
 				}
 			}
 		}
@@ -439,8 +447,10 @@ namespace com.savour.games
 			}else{
 				if ((bool)pictureGuardar2.Tag == true){
 					CargarNumeroPartida(_PATHSAVE2) ;
-					pictureGuardar2.Image = imageListGuardar.Images[6+idiomaEspaniol] ;
-					pictureGuardar2.Tag = false ;
+					if (System.IO.File.Exists(System.IO.Path.Combine(pathDir,_PATHSAVE2)) == false){
+						pictureGuardar2.Image = imageListGuardar.Images[6+idiomaEspaniol] ;
+						pictureGuardar2.Tag = false ;
+					}
 				}
 			}
 		}
@@ -467,8 +477,10 @@ namespace com.savour.games
 			}else{
 				if ((bool)pictureGuardar3.Tag == true){
 					CargarNumeroPartida(_PATHSAVE3) ;
-					pictureGuardar3.Image = imageListGuardar.Images[10+idiomaEspaniol] ;
-					pictureGuardar3.Tag = false ;
+					if (System.IO.File.Exists(System.IO.Path.Combine(pathDir,_PATHSAVE3)) == false){
+						pictureGuardar3.Image = imageListGuardar.Images[10+idiomaEspaniol] ;
+						pictureGuardar3.Tag = false ;
+					}
 				}
 			}
 		}
@@ -495,8 +507,10 @@ namespace com.savour.games
 			}else{
 				if ((bool)pictureGuardar4.Tag == true){
 					CargarNumeroPartida(_PATHSAVE4) ;
-					pictureGuardar4.Image = imageListGuardar.Images[14+idiomaEspaniol] ;
-					pictureGuardar4.Tag = false ;
+					if (System.IO.File.Exists(System.IO.Path.Combine(pathDir,_PATHSAVE4)) == false){
+						pictureGuardar4.Image = imageListGuardar.Images[14+idiomaEspaniol] ;
+						pictureGuardar4.Tag = false ;
+					}
 				}
 			}
 		}
@@ -523,8 +537,10 @@ namespace com.savour.games
 			}else{
 				if ((bool)pictureGuardar5.Tag == true){
 					CargarNumeroPartida(_PATHSAVE5) ;
-					pictureGuardar5.Image = imageListGuardar.Images[18+idiomaEspaniol] ;
-					pictureGuardar5.Tag = false ;
+					if (System.IO.File.Exists(System.IO.Path.Combine(pathDir,_PATHSAVE5)) == false){
+						pictureGuardar5.Image = imageListGuardar.Images[18+idiomaEspaniol] ;
+						pictureGuardar5.Tag = false ;
+					}
 				}
 			}
 		}
@@ -636,11 +652,12 @@ namespace com.savour.games
 		/// <summary>
 		/// Reads a save file written by GuardarPartida. Both methods must keep the same line order
 		/// and marker texts, or every later field is misread. Any line that fails to parse shows
-		/// the exception and skips the rest, so the fields already read stay changed and the file
-		/// is not deleted. bool fields are read with bool.Parse, which accepts the "True"/"False"
-		/// written by bool.ToString.
+		/// the exception, closes the file and returns false, so the fields already read stay
+		/// changed and the file is not deleted. bool fields are read with bool.Parse, which accepts
+		/// the "True"/"False" written by bool.ToString.
 		/// </summary>
-		private void CargarDatosPartida(string rutaPartida){
+		private bool CargarDatosPartida(string rutaPartida){
+			System.IO.StreamReader sr = null ;
 			try{
 				casColorActual = null ;
 				
@@ -652,7 +669,7 @@ namespace com.savour.games
 				int num ;
 				
 				string rutaPartidaGuardada = System.IO.Path.Combine(pathDir,rutaPartida) ;
-				System.IO.StreamReader sr  = new StreamReader(rutaPartidaGuardada,System.Text.Encoding.ASCII ) ;
+				sr  = new StreamReader(rutaPartidaGuardada,System.Text.Encoding.ASCII ) ;
 				cadena = sr.ReadLine();
 				dificultadActual  = int.Parse(cadena);
 				cadena = sr.ReadLine();
@@ -742,8 +759,13 @@ namespace com.savour.games
 				// Loading consumes the slot, which is why the slot picture is switched to its
 				// empty image after a load.
 				System.IO.File.Delete(rutaPartidaGuardada);
+				return true ;
 			}catch (Exception ex){
+				if (sr != null){
+					sr.Close();
+				}
 				MessageBox.Show(ex.ToString(),"error en CargarDatosPartida()");
+				return false ;
 			}
 		}
 		
