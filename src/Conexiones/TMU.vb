@@ -17,7 +17,7 @@ Public Class TMU
         ' With no row, valor is null.
         If EsUnaPrecuenta = False Then strconsultaCliente = "Select id,  case when ver_etiqueta=true then  etiqueta_tmu else ' ' end as Etiqueta,(Select max(dato_cliente) from clientes_datos cd where cd.id_cliente_campo=cc.id  and cd.id_cliente=" & idCliente & ") as valor ,formato_etiqueta,formato_valor  ,orden_tmu,encabezado,tabla_id,alineacion,retorno,espacios from clientes_campos cc where id>0 and imprimir_tmu=true  order by orden_tmu "
 
-        If EsUnaPrecuenta = True Then strconsulta = "Select id ,case when ver_etiqueta=true then Etiqueta else '' end as etiqueta,valor,formato_etiqueta,formato_valor ,orden_tmu,encabezado,tabla_id,alineacion,retorno from impresion_tmu_datos where imprimir_tmu=true and en_precuenta=true order by orden_tmu "
+        If EsUnaPrecuenta = True Then strconsulta = "Select id ,case when ver_etiqueta=true then Etiqueta else '' end as etiqueta,valor,formato_etiqueta,formato_valor ,orden_tmu,encabezado,tabla_id,alineacion,retorno,espacios from impresion_tmu_datos where imprimir_tmu=true and en_precuenta=true order by orden_tmu "
         If EsUnaPrecuenta = True Then strconsultaCliente = "Select id,  case when ver_etiqueta=true then  etiqueta_tmu else ' ' end as Etiqueta,(Select max(dato_cliente) from clientes_datos cd where cd.id_cliente_campo=cc.id   and cd.id_cliente=" & idCliente & ") as valor ,formato_etiqueta,formato_valor  ,orden_tmu,encabezado,tabla_id,alineacion,retorno,espacios from clientes_campos cc where id>0 and imprimir_tmu=true and cc.en_precuenta=true  order by orden_tmu "
 
 
@@ -119,7 +119,7 @@ Public Class TMU
         ' This estimates header height by summing over all three field tables. A field with value
         ' format 4 or 5 counts 0.7 and any other counts 0.418. For example, one format-4 field and
         ' two others give 0.7 + 0.418 × 2 = 1.536.
-        Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=true)union(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=true)union(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=true)) as valor "
+        Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=true)union all(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=true)union all(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=true)) as valor "
         Dim I As Double = New cls_conexion().RetEscalar(sqlconsulta)
         Return I
 
@@ -129,7 +129,7 @@ Public Class TMU
     ''' This uses the same weights as the header, but only for fields with encabezado=false.
     ''' </summary>
     Function RegisrosPie() As Double
-        Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=false)union(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=false)union(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=false)) as valor "
+        Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=false)union all(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=false)union all(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=false)) as valor "
         Dim I As Double = New cls_conexion().RetEscalar(sqlconsulta)
         Return I
 

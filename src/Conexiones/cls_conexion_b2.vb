@@ -71,6 +71,10 @@ Public Class cls_conexion_b2
 100:        cn.Close()
 110:        Return cant
         Catch ex As Exception
+            SaveError("Conexiones", "cls_conexion_b2", _
+                      "RecordCount", _
+                      "Function", "System.Int64", _
+                      Err.Erl, ex, "")
 130:        Return -1
         Finally
             If Not cn Is Nothing Then
@@ -96,6 +100,10 @@ Public Class cls_conexion_b2
 100:        cn.Close()
 110:        Return cant
         Catch ex As Exception
+            SaveError("Conexiones", "cls_conexion_b2", _
+                      "RecordCount", _
+                      "Function", "System.Int64", _
+                      Err.Erl, ex, "")
 130:        Return -1
         Finally
             If Not cn Is Nothing Then
@@ -382,11 +390,11 @@ Public Class cls_conexion_b2
 90:         cmd = New NpgsqlCommand(tSQl, cn)
 100:        cmd.Prepare()
 110:        Valor = cmd.ExecuteScalar()
-120:
+120:        tr.Commit()
             If Valor Is System.DBNull.Value Then
 130:            Return 0
             End If
-150:        tr.Commit()
+150:
 160:        Return Valor
         Catch ex As Exception
             SaveError("Conexiones", "cls_conexion_b2", _
@@ -430,7 +438,7 @@ Public Class cls_conexion_b2
         Try
 60:
 70:
-            Dim cmd(10) As NpgsqlCommand
+            Dim cmd(lista.Count - 1) As NpgsqlCommand
 80:         cn = New cls_conexion_b2().AbrirBase
 90:         tr = cn.BeginTransaction()
             'primera sentencia a ejecutar 
@@ -563,13 +571,13 @@ Public Class cls_conexion_b2
 120:            [cStr].Append("{")
 130:
                 For idx1 As Integer = 0 To Dt.Columns.Count - 1
-140:                rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Rows(idx)(idx1).ToString)
+140:                rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Rows(idx)(idx1).ToString.Replace("\", "\\").Replace("""", "\"""))
 150:
                 Next
 160:            [cStr].Append(rStr & "},")
 170:
             Next
-180:        [cStr] = New System.Text.StringBuilder([cStr].ToString.Substring(0, [cStr].ToString.Length - 1))
+180:        [cStr] = New System.Text.StringBuilder([cStr].ToString.TrimEnd(","c))
 190:        [cStr].Append("]}")
 200:        Return [cStr].ToString()
         Catch ex As Exception
@@ -619,17 +627,17 @@ Public Class cls_conexion_b2
 210:                str.Append("{")
 220:
                     For idx1 As Integer = 0 To Dt.Columns.Count - 1
-230:                    rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Rows(idx)(idx1).ToString)
+230:                    rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Rows(idx)(idx1).ToString.Replace("\", "\\").Replace("""", "\"""))
 240:
                     Next
 250:                str.Append(rStr & "},")
 260:
                 Next
-270:            str = New System.Text.StringBuilder(str.ToString.Substring(0, str.ToString.Length - 1))
+270:            str = New System.Text.StringBuilder(str.ToString.TrimEnd(","c))
 280:            str.Append("],")
 290:
             Next
-300:        str = New System.Text.StringBuilder(str.ToString.Substring(0, str.ToString.Length - 1))
+300:        str = New System.Text.StringBuilder(str.ToString.TrimEnd(","c))
 310:        str.Append("}")
 320:        Return str.ToString()
         Catch ex As Exception
