@@ -299,8 +299,8 @@ namespace com.savour.games
 						InicializarTimers();
 						InicializarLabels();
 						// The timer stays off while the loaded data replaces the freshly
-						// initialised values and the board is redrawn. It is re-enabled at line
-						// 181.
+						// initialised values and the board is redrawn, and is re-enabled after
+						// a load that succeeds.
 						timer1.Enabled = false ;
 				
 						if (CargarDatosPartida(rutaPartida) == false){
