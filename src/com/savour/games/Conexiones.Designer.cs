@@ -654,7 +654,7 @@ namespace com.savour.games {
       // 
       labelPuntos.Font = new Font("Tahoma", 8F, FontStyle.Bold);
       labelPuntos.ForeColor = SystemColors.Info;
-      labelPuntos.Location = new Point(ASCII_NINE, 3);
+      labelPuntos.Location = new Point(57, 3);
       labelPuntos.Name = "labelPuntos";
       labelPuntos.Size = new Size(70, 12);
       // 
@@ -1597,7 +1597,7 @@ namespace com.savour.games {
       txtEscribirHof.Location = new Point(65, 69);
       txtEscribirHof.MaxLength = 6;
       txtEscribirHof.Name = "txtEscribirHof";
-      txtEscribirHof.Size = new Size(80, _DESPLAZAMIENTOHOF);
+      txtEscribirHof.Size = new Size(80, 23);
       txtEscribirHof.TabIndex = 132;
       txtEscribirHof.KeyPress += new KeyPressEventHandler(
           this.ManejadorTeclaHof);
@@ -1605,7 +1605,7 @@ namespace com.savour.games {
       // labelEscribirHof
       // 
       labelEscribirHof.Font = new Font("Tahoma", 9F, FontStyle.Bold);
-      labelEscribirHof.Location = new Point(40, ASCII_ONE);
+      labelEscribirHof.Location = new Point(40, 49);
       labelEscribirHof.Name = "labelEscribirHof";
       labelEscribirHof.Size = new Size(150, 20);
       labelEscribirHof.Text = "Escriba su Nombre:";
@@ -1784,16 +1784,16 @@ namespace com.savour.games {
       // 
       labelHOF1.Font = new Font("Arial", 8F, FontStyle.Bold | FontStyle.Underline);
       labelHOF1.ForeColor = Color.Gold;
-      labelHOF1.Location = new Point(65, ASCII_ONE);
+      labelHOF1.Location = new Point(65, 49);
       labelHOF1.Name = "labelHOF1";
-      labelHOF1.Size = new Size(116, ASCII_RETURN);
+      labelHOF1.Size = new Size(116, 13);
       labelHOF1.Text = "SALON DE LA FAMA";
       // 
       // labelMarcadorPuntuacion
       // 
       labelMarcadorPuntuacion.Font =
           new Font("Tahoma", 10F, FontStyle.Bold);
-      labelMarcadorPuntuacion.Location = new Point(40, ASCII_ONE);
+      labelMarcadorPuntuacion.Location = new Point(40, 49);
       labelMarcadorPuntuacion.Name = "labelMarcadorPuntuacion";
       labelMarcadorPuntuacion.Size = new Size(150, 20);
       // 
@@ -1935,7 +1935,7 @@ namespace com.savour.games {
       // 
       imagenBanderaIng.Image =
           (Image)resources.GetObject("imagenBanderaIng.Image");
-      imagenBanderaIng.Location = new Point(125, ASCII_ZMINUS);
+      imagenBanderaIng.Location = new Point(125, 122);
       imagenBanderaIng.Name = "imagenBanderaIng";
       imagenBanderaIng.Size = new Size(53, 34);
       imagenBanderaIng.Click += new EventHandler(ManejadorClickIngles);
@@ -1944,7 +1944,7 @@ namespace com.savour.games {
       // 
       imagenBanderaEsp.Image =
           (Image)resources.GetObject("imagenBanderaEsp.Image");
-      imagenBanderaEsp.Location = new Point(52, ASCII_ZMINUS);
+      imagenBanderaEsp.Location = new Point(52, 122);
       imagenBanderaEsp.Name = "imagenBanderaEsp";
       imagenBanderaEsp.Size = new Size(53, 36);
       imagenBanderaEsp.Click += new EventHandler(ManejadorClickEspaniol);

@@ -17,11 +17,6 @@ namespace com.savour.games
 		private const int _JUEGODESAFIO = 1 ;
 		// Codigos de caracter.
 		private const int ASCII_RETURN = 13 ;
-		private const int ASCII_ONE = 49 ;
-		private const int ASCII_NINE = 57 ;
-		private const int ASCII_ZMINUS = 122 ;
-		// Alto de la caja del nombre del Salon de la Fama.
-		private const int _DESPLAZAMIENTOHOF = 23 ;
 		// Archivos de la carpeta del programa y la web del autor.
 		private const string _PATHIDIOMA = "Ingles.txt" ;
 		private const string _PATHHOWTO = "ComoJugar.htm" ;
