@@ -61,7 +61,7 @@ public class ArranqueTests
 		using (var juego = new Juego())
 		{
 			juego.Clic("imagenBanderaIng");
-			Assert.Equal("Game", juego.Campo<MenuItem>("mnuClear").Text);
+			Assert.Equal("Game", juego.Campo<MenuItem>("mnuPartida").Text);
 			Assert.Equal("&Practice", juego.Campo<MenuItem>("menuItem3").Text);
 			Assert.Equal("&Hall of Fame", juego.Campo<MenuItem>("menuItem9").Text);
 			Assert.Equal("Extra Time: ", juego.Campo<Label>("labelTextoTiempoE").Text);

@@ -7,7 +7,7 @@ namespace com.savour.games {
   public partial class Conexiones : Form {
     private IContainer components = null;
     private MainMenu mainMenu1;
-    private MenuItem mnuClear;
+    private MenuItem mnuPartida;
     private MenuItem menuItem3;
     private MenuItem menuItem4;
     private MenuItem menuItem6;
@@ -199,7 +199,7 @@ namespace com.savour.games {
     private void InitializeComponent() {
       ComponentResourceManager resources = new ComponentResourceManager(typeof(Conexiones));
       mainMenu1 = new MainMenu();
-      mnuClear = new MenuItem();
+      mnuPartida = new MenuItem();
       menuItem3 = new MenuItem();
       menuItem4 = new MenuItem();
       menuItem6 = new MenuItem();
@@ -391,15 +391,15 @@ namespace com.savour.games {
       // 
       // mainMenu1
       // 
-      mainMenu1.MenuItems.Add(mnuClear);
+      mainMenu1.MenuItems.Add(mnuPartida);
       mainMenu1.MenuItems.Add(menuItem18);
       // 
-      // mnuClear
+      // mnuPartida
       // 
-      mnuClear.MenuItems.Add(menuItem3);
-      mnuClear.MenuItems.Add(menuItem17);
-      mnuClear.MenuItems.Add(menuItem16);
-      mnuClear.Text = "Partida";
+      mnuPartida.MenuItems.Add(menuItem3);
+      mnuPartida.MenuItems.Add(menuItem17);
+      mnuPartida.MenuItems.Add(menuItem16);
+      mnuPartida.Text = "Partida";
       // 
       // menuItem3
       // 

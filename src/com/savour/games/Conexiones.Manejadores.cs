@@ -23,7 +23,7 @@ namespace com.savour.games
 		//Manejador de teclas en el HOF
 		private void ManejadorTeclaHof(object sender, System.Windows.Forms.KeyPressEventArgs e){
 			int keyChar = e.KeyChar;
-			//Si no se ha terminado de EscribirEnElHof el nombre en el HOF
+			//Si no se ha terminado de escribir el nombre en el HOF
 			if(!finTeclasHOF){
 				//Detectamos si lo que hemos pulsado es un retorno de carro, si fuera asi, guardaríamos el nombre del player.
 				if(keyChar == ASCII_RETURN){

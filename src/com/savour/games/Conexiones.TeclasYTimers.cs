@@ -199,12 +199,12 @@ namespace com.savour.games
 			}
 
 			// For example, 125 shows as "2:05" and 45 shows as "45".
-			int miniutos=contadorTimer1/60;
+			int minutos=contadorTimer1/60;
 			int segundos=contadorTimer1%60;
 			string textoTiempo="";
 
-			if(miniutos>0){
-				textoTiempo=miniutos.ToString()+":";
+			if(minutos>0){
+				textoTiempo=minutos.ToString()+":";
 				if(segundos<10){
 					textoTiempo+="0";	
 				}

@@ -139,7 +139,7 @@ namespace com.savour.games
 					fondoAcercaDeIng.Visible =  true ;
 					System.IO.StreamReader sr  = new StreamReader(rutaIdioma,System.Text.Encoding.ASCII ) ;
 					string cadena = sr.ReadLine();
-					mnuClear.Text = cadena.Substring(0,cadena.IndexOf('-')) ;
+					mnuPartida.Text = cadena.Substring(0,cadena.IndexOf('-')) ;
 
 					cadena = sr.ReadLine();
 					menuItem18.Text = cadena.Substring(0,cadena.IndexOf('-')) ;
@@ -285,8 +285,8 @@ namespace com.savour.games
 				}
 			
 				if (res== DialogResult.Yes){
-					string rutaArchivoAGuardar = System.IO.Path.Combine(pathDir,rutaPartida) ;
-					if (System.IO.File.Exists(rutaArchivoAGuardar) == true){
+					string rutaArchivoACargar = System.IO.Path.Combine(pathDir,rutaPartida) ;
+					if (System.IO.File.Exists(rutaArchivoACargar) == true){
 						// Save slots only hold challenge games, because MenuGuardarPartida refuses
 						// practice mode.
 						tipoJuego = _JUEGODESAFIO ;
