@@ -134,8 +134,7 @@ namespace com.savour.games
 		private void EventoTimer(object myObject, EventArgs myEventArgs)
 		{
 			if(labelConfirmar.Text.CompareTo(textoLabelConfirmar)==0){
-				System.Drawing.Color colorLabelConfirmar=labelConfirmar.ForeColor;
-				if(colorLabelConfirmar.Equals(SystemColors.Info)){
+				if(labelConfirmar.ForeColor.Equals(SystemColors.Info)){
 					labelConfirmar.ForeColor=SystemColors.ControlDarkDark;
 				}else{
 					labelConfirmar.ForeColor=SystemColors.Info;
@@ -193,7 +192,7 @@ namespace com.savour.games
 				}
 				if(esperandoConfirmacion1 || esperandoConfirmacion2 || esperandoConfirmacion3){
 					labelConfirmar.Text=textoLabelConfirmar;
-				}else if(!esperandoConfirmacion1 && !esperandoConfirmacion2 && !esperandoConfirmacion3){
+				}else{
 					labelConfirmar.Text="";
 				}
 			}
@@ -234,7 +233,7 @@ namespace com.savour.games
 				puntos++;
 				bonus--;
 				labelMarcadorPuntuacion.Text=textoLabelPuntuacion+": "+puntos;
-				labelMarcadorBonus.Text=" "+"Bonus"+": "+bonus;
+				labelMarcadorBonus.Text=" Bonus: "+bonus;
 			}else{
 				string pathSound=System.IO.Path.Combine(pathDir,_PATHSONIDO7);
 				Sound sound=new Sound(pathSound);

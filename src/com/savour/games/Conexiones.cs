@@ -239,8 +239,8 @@ namespace com.savour.games
 					System.Windows.Forms.MessageBox.Show("Language file didn't find","Error");
 				}
 
-			}catch (Exception ex2){
-				MessageBox.Show(ex2.Message.ToString(),"Error en cambiarIdioma()");
+			}catch (Exception ex){
+				MessageBox.Show(ex.Message,"Error en cambiarIdioma()");
 			}
 		}
 
@@ -564,12 +564,10 @@ namespace com.savour.games
 		/// casilla.ToString must produce the same shape.
 		/// </summary>
 		private casilla StringToCasilla(string cadena){
-			casilla cas ;
 			int a = int.Parse(cadena.Substring(0,cadena.IndexOf('-')));
 			int b = int.Parse(cadena.Substring(cadena.IndexOf('-')+1, cadena.IndexOf('_') - cadena.IndexOf('-')-1 ));
 			int c = int.Parse(cadena.Substring(cadena.IndexOf('_')+1));
-			cas = new casilla(a,b,c);
-			return cas;
+			return new casilla(a,b,c);
 		}
 
 		/// <summary>
@@ -692,8 +690,8 @@ namespace com.savour.games
 				coordenadaJ = int.Parse(cadena);
 				cadena = sr.ReadLine();
 				// The "casColorActual" marker and its cell are written only when a path is in
-				// progress. When the marker is present, line 508 consumes the "Inicio Pila"
-				// marker. Otherwise this read has already consumed it.
+				// progress. When the marker is present, the read after its cell consumes the
+				// "Inicio Pila" marker. Otherwise this read has already consumed it.
 				if (cadena.CompareTo("casColorActual") == 0){
 					cadena = sr.ReadLine();
 					casColorActual = StringToCasilla(cadena);
@@ -750,7 +748,6 @@ namespace com.savour.games
 				// here aborts the load.
 				timer3.Interval  = int.Parse(cadena);
 				sr.Close();
-				rutaPartidaGuardada = System.IO.Path.Combine(pathDir,rutaPartida) ;
 				// Loading consumes the slot, which is why the slot picture is switched to its
 				// empty image after a load.
 				System.IO.File.Delete(rutaPartidaGuardada);
@@ -783,7 +780,6 @@ namespace com.savour.games
 					if (timer3 != null){
 						timer3.Enabled = false ;
 					}
-					rutaArchivoAGuardar = System.IO.Path.Combine(pathDir,rutaPartida) ;
 					StreamWriter sw = new StreamWriter(rutaArchivoAGuardar,false,System.Text.Encoding.ASCII);
 						sw.WriteLine(dificultadActual.ToString());
 					int cont ;
@@ -1053,7 +1049,6 @@ namespace com.savour.games
 					auxCasilla = pilaCasillas.Pop() ;
 					casilla aux1 = (casilla)casillas[auxCasilla.devi(),auxCasilla.devj()].Tag;
 					aux1.modificarNumColor(0) ;
-					casillas[auxCasilla.devi(),auxCasilla.devj()].Tag = aux1 ;
 					casillas[auxCasilla.devi(),auxCasilla.devj()].Image = imageList1.Images[4] ;
 				}
 				auxCasilla = pilaCasillas.Pop();
@@ -1295,7 +1290,7 @@ namespace com.savour.games
 						menuItem10.Enabled = false ;
 						teclaPulsada = false ;
 						labelMarcadorPuntuacion.Text = textoLabelPuntuacion+": "+puntos ;
-						labelMarcadorBonus.Text = " "+"Bonus"+": "+bonus ;
+						labelMarcadorBonus.Text = " Bonus: "+bonus ;
 						labelMarcadorTiempo.Text = labelTextoTiempoE.Text+tiempoExtra ;
 						labelMarcadorNivel.Text = textoLabelNivel+": "+juego[dificultadActual].getDificultad(idiomaEspaniol) ;
 						PasarPanelPuntuacionAdelante() ;

@@ -44,8 +44,6 @@ namespace com.savour.games
             // Holds the board being filled. It is replaced by a new list after each board is added
             // to the level list.
             List<casilla> panelPrincipiante = new List<casilla>();
-            casilla casillaPrincipiante = new casilla();
-            List<Dictionary<int, List<casilla>>> paneles = new List<Dictionary<int, List<casilla>>>();
 
             //create Puzzle 1
             try
