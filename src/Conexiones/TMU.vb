@@ -120,8 +120,7 @@ Public Class TMU
         ' format 4 or 5 counts 0.7 and any other counts 0.418. For example, one format-4 field and
         ' two others give 0.7 + 0.418 × 2 = 1.536.
         Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=true)union all(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=true)union all(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=true)) as valor "
-        Dim I As Double = New cls_conexion().RetEscalar(sqlconsulta)
-        Return I
+        Return New cls_conexion().RetEscalar(sqlconsulta)
 
     End Function
 
@@ -130,8 +129,7 @@ Public Class TMU
     ''' </summary>
     Function RegisrosPie() As Double
         Dim sqlconsulta As String = "select sum(valor) from((select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as Valor from impresion_tmu_datos where imprimir_tmu=true  and encabezado=false)union all(select sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End) as valor  from impresion_tmu_datos_cliente where imprimir_tmu=true  and encabezado=false)union all(select  sum(case when formato_Valor=4  then 0.7 when formato_valor=5 then 0.7 else 0.418 End)  as valor  from clientes_campos where imprimir_tmu=true  and encabezado=false)) as valor "
-        Dim I As Double = New cls_conexion().RetEscalar(sqlconsulta)
-        Return I
+        Return New cls_conexion().RetEscalar(sqlconsulta)
 
     End Function
 

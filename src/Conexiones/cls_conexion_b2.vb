@@ -617,7 +617,7 @@ Public Class cls_conexion_b2
 150:                    str.Append("{")
 160:
                         For idx1 As Integer = 0 To Dt.Columns.Count - 1
-170:                        rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Columns(idx1).DataType.FullName.ToString)
+170:                        rStr = rStr.Replace(Dt.Columns(idx1).ToString + idx1.ToString + "¾", Dt.Columns(idx1).DataType.FullName)
 180:
                         Next
 190:                    str.Append(rStr & "},")
@@ -652,7 +652,6 @@ Public Class cls_conexion_b2
         Try
             Dim doc As System.Xml.XmlDocument
             Dim dataSet As DataSet
-10:         doc = New System.Xml.XmlDocument()
 20:         doc = Newtonsoft.Json.JsonConvert.DeserializeXmlNode(valores)
 30:         dataSet = New DataSet()
 40:         dataSet.ReadXml(New System.Xml.XmlNodeReader(doc))
