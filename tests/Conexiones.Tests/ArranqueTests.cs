@@ -3,7 +3,7 @@ using System.IO;
 using System.Windows.Forms;
 using Xunit;
 
-/// <summary>Start, language, help, about and exit (issue 2).</summary>
+/// <summary>Start, language, help, about and exit.</summary>
 public class ArranqueTests
 {
 	/// <summary>Puts a recording IExplore.exe first on PATH; returns the file it writes its arguments to.</summary>

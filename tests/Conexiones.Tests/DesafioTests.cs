@@ -2,7 +2,7 @@ using System.Drawing;
 using System.Windows.Forms;
 using Xunit;
 
-/// <summary>Challenge play: clock, bonus, extra time, score tally, next level and game over (issue 4).</summary>
+/// <summary>Challenge play: clock, bonus, extra time, score tally, next level and game over.</summary>
 public class DesafioTests
 {
 	static T Campo<T>(Juego juego, string nombre) => juego.Campo<T>(nombre);

@@ -5,7 +5,7 @@ using System.Windows.Forms;
 using com.savour.games;
 using Xunit;
 
-/// <summary>Save slots: saving a challenge game and loading it back (issue 6).</summary>
+/// <summary>Save slots: saving a challenge game and loading it back.</summary>
 public class PartidasTests
 {
 	static readonly Keys D = Keys.Down, U = Keys.Up, L = Keys.Left, R = Keys.Right;

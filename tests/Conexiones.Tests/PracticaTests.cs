@@ -4,7 +4,7 @@ using System.Windows.Forms;
 using com.savour.games;
 using Xunit;
 
-/// <summary>Practice play: boards, moving, drawing, editing and winning (issue 3).</summary>
+/// <summary>Practice play: boards, moving, drawing, editing and winning.</summary>
 public class PracticaTests
 {
 	static readonly Keys D = Keys.Down, U = Keys.Up, L = Keys.Left, R = Keys.Right, Intro = Keys.Return;
