@@ -15,7 +15,7 @@ namespace com.savour.games
 		// Tipos de juego.
 		private const int _JUEGOPRACTICAR = 0 ;
 		private const int _JUEGODESAFIO = 1 ;
-		// Codigos de caracter.
+		// Codigo de caracter.
 		private const int ASCII_RETURN = 13 ;
 		// Archivos de la carpeta del programa y la web del autor.
 		private const string _PATHIDIOMA = "Ingles.txt" ;
